@@ -66,12 +66,8 @@ Public Class Form1
 
         Dim StrRead As String           'Proměnná řetězce
 
-        Dim FilePath As String = Path.GetDirectoryName(Assembly.GetExecutingAssembly().GetName().CodeBase)    'Zjištění cesty k exe
+        Dim FilePath As String = Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location)    'Zjištění cesty k exe
         FilePath &= "\Config.txt"                                                                            'Doplnění jména souboru
-        ' CodeBase is a file URI. After GetDirectoryName the path starts with "file:\", and
-        ' removing those 6 characters leaves a plain local path.
-        Dim Pos As Integer = FilePath.IndexOf("file:\")
-        If Pos >= 0 Then FilePath = FilePath.Remove(Pos, 6)         'Odstranění přefixu
 
         Dim ConfigFile As StreamReader = My.Computer.FileSystem.OpenTextFileReader(FilePath)    'Otevření konfiguračního souboru
 
@@ -141,11 +137,9 @@ Chyba:                                  'Návěští chyby při neexistenci konf
     Private Sub SaveConfig()    'Procedura uložení konfigurace
         On Error GoTo Chyba             'Přesměrování na chybu
 
-        Dim FilePath As String = Path.GetDirectoryName(Assembly.GetExecutingAssembly().GetName().CodeBase)    'Zjištění cesty k exe
+        Dim FilePath As String = Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location)    'Zjištění cesty k exe
         Dim UTF8 As New UTF8Encoding()    'Kódování UTF8
         FilePath &= "\Config.txt"                                                                            'Doplnění jména souboru
-        Dim Pos As Integer = FilePath.IndexOf("file:\")
-        If Pos >= 0 Then FilePath = FilePath.Remove(Pos, 6)         'Odstranění přefixu
 
         ' False means any existing file is overwritten.
         Dim ConfigFile As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(FilePath, False, UTF8)    'Otevření konfiguračního souboru
@@ -236,11 +230,10 @@ Chyba:                                  'Návěští chyby při neexistenci konf
                     ' between T and C. For "T01C0.800" C is at 3, so the number is "01" and the
                     ' diameter text is "0.800".
                     Tool = Convert.ToInt32(Mid(Note, 2, Posun - 1))                 'Načtení čísla nástroje
-                    ' Convert.ToSingle follows the current culture, so replacing the point with a
-                    ' comma gives the intended diameter only where the comma is the decimal
-                    ' separator. Tool numbers above 20 go out of range and end in the import error
-                    ' message.
-                    Tools(Tool) = Convert.ToSingle(Mid(Note, Posun + 2).Replace(".", ","))   'Načtení návrhového průměru nástroje
+                    ' The diameter is written with a point in every drill file, so it is read in
+                    ' the invariant culture. Tool numbers above 20 go out of range and end in the
+                    ' import error message.
+                    Tools(Tool) = Convert.ToSingle(Mid(Note, Posun + 2), Globalization.CultureInfo.InvariantCulture)   'Načtení návrhového průměru nástroje
                     ' This counts definition lines, so a tool defined twice is counted twice in
                     ' the status text.
                     Count += 1
@@ -318,10 +311,11 @@ Chyba:                                          'Návěští chyby při importu
         ActualTool = "No tool set"                                      'Kontrolní rychlonávětí
 
         For i = 0 To MillCount - 1                                      'Pro cyklus 0 až MillCount
-            ' ActualTool starts as a text that no tool number can equal, so the first slot always
-            ' gets a tool-change block. Slots keep their file order, so a tool that returns after
-            ' another tool is announced again.
-            If MillAxes(i, 2) <> ActualTool Then    'Pokud je nástroj jiný
+            ' The tool-change block is written only while Tools change is checked. ActualTool
+            ' starts as a text that no tool number can equal, so then the first slot always gets
+            ' one. Slots keep their file order, so a tool that returns after another tool is
+            ' announced again.
+            If ToolsChangeCheck.Checked AndAlso MillAxes(i, 2) <> ActualTool Then    'Pokud je nástroj jiný
                 ActualTool = MillAxes(i, 2)                                 'Načti nový název nástroje jako kontrolní
                 ' The spindle is stopped before the rise to the change height and the M01 pause,
                 ' and it is restarted only after the pause.

@@ -45,7 +45,7 @@ Public NotInheritable Class ProgramRun
         Program.BeginErrorReadLine()
     End Sub
 
-    Private Shared Function Xdotool(arguments As String) As String
+    Public Shared Function Xdotool(arguments As String) As String
         Dim start As New ProcessStartInfo("xdotool", arguments) With {
             .UseShellExecute = False, .RedirectStandardOutput = True}
         Using tool = Process.Start(start)
@@ -92,22 +92,18 @@ Public NotInheritable Class ProgramRun
         Click(strip, menu + 40, item)
     End Sub
 
-    Public Sub Keys(arguments As String)
-        Xdotool(arguments)
-    End Sub
-
     ''' <summary>Types a full path into the dialog's File name box and chooses it.</summary>
     Public Sub ChooseFile(dialogTitle As String, fullPath As String)
         WaitForWindow(dialogTitle)
-        Keys("type --delay 10 " & fullPath)
-        Keys("key Return")
+        Xdotool("type --delay 10 " & fullPath)
+        Xdotool("key Return")
         Assert.True(WaitUntil(Function() Windows(dialogTitle).Length = 0), "dialog stayed open")
     End Sub
 
     ''' <summary>Cancels the dialog with Escape.</summary>
     Public Sub Cancel(dialogTitle As String)
         WaitForWindow(dialogTitle)
-        Keys("key Escape")
+        Xdotool("key Escape")
         Assert.True(WaitUntil(Function() Windows(dialogTitle).Length = 0), "dialog stayed open")
     End Sub
 

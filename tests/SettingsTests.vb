@@ -31,8 +31,8 @@ Public Class SettingsTests
         Using run As New ProgramRun(Config())
             ' The Speed box, at its place in the window.
             run.Click(run.WaitForWindow(ProgramRun.MainTitle), 300, 270)
-            run.Keys("key End BackSpace BackSpace BackSpace BackSpace BackSpace")
-            run.Keys("type 8000")
+            ProgramRun.Xdotool("key End BackSpace BackSpace BackSpace BackSpace BackSpace")
+            ProgramRun.Xdotool("type 8000")
             run.ChooseMenu(ProgramRun.FileMenu, ProgramRun.SecondItem)
             Dim configPath = Path.Combine(run.Folder, "Config.txt")
             Assert.True(ProgramRun.WaitUntil(Function() File.ReadAllText(configPath).Contains("8000")))

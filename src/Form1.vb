@@ -72,13 +72,16 @@ Public Class Form1
         Dim ConfigFile As StreamReader = My.Computer.FileSystem.OpenTextFileReader(FilePath)    'Otevření konfiguračního souboru
 
         ' Lines before the marker are skipped. The reads below must follow the order in which
-        ' SaveConfig writes, so adding a setting means changing both.
+        ' SaveConfig writes, so adding a setting means changing both. A file that ends before a
+        ' marker ends in the error message.
         Do             'Cyklus načítání dat
             StrRead = ConfigFile.ReadLine           'Načtení řádku ze souboru
+            If StrRead Is Nothing Then Throw New EndOfStreamException()
         Loop Until StrRead = "+Start script"
 
         StrRead = ConfigFile.ReadLine               'Načtení prvního řádku
         Do While StrRead <> "-Start script"         'Dokud se nemění řetězec
+            If StrRead Is Nothing Then Throw New EndOfStreamException()
             ' Lines are appended to the box, which relies on it being empty. This holds because
             ' OpenConfig runs only from Form1_Load.
             StartScript.Text &= StrRead & Environment.NewLine   'Nastavení textu START SCRIPT přidáním řetězce a novým řádkem
@@ -119,10 +122,12 @@ Public Class Form1
 
         Do             'Cyklus načítání dat
             StrRead = ConfigFile.ReadLine           'Načtení řádku ze souboru
+            If StrRead Is Nothing Then Throw New EndOfStreamException()
         Loop Until StrRead = "+End script"
 
         StrRead = ConfigFile.ReadLine               'Načtení prvního řádku
         Do While StrRead <> "-End script"           'Dokud se nemění řetězec
+            If StrRead Is Nothing Then Throw New EndOfStreamException()
             EndScript.Text &= StrRead & Environment.NewLine   'Nastavení textu START SCRIPT přidáním řetězce a novým řádkem
             StrRead = ConfigFile.ReadLine               'Načtení dalšího řádku ze souboru
         Loop
@@ -131,6 +136,7 @@ Public Class Form1
         Exit Sub                        'Konec procedury
 
 Chyba:                                  'Návěští chyby při neexistenci konfiguračního souboru
+        If ConfigFile IsNot Nothing Then ConfigFile.Close()
         Message = MsgBox("Configuration file opening error!", MsgBoxStyle.Critical, "Warning !")    'Oznámení o chybě v okně zprávy
     End Sub
 
@@ -261,6 +267,7 @@ Chyba:                                  'Návěští chyby při neexistenci konf
         Exit Sub
 
 Chyba:                                          'Návěští chyby při importu
+        If ExcellonFile IsNot Nothing Then ExcellonFile.Close()
         Message = MsgBox("File import error!", MsgBoxStyle.Critical, "Warning !")    'Oznámení o chybě v okně zprávy
     End Sub
 
@@ -321,7 +328,7 @@ Chyba:                                          'Návěští chyby při importu
                 ' and it is restarted only after the pause.
                 GCodeFile.WriteLine("M05")                                      'Vřeteno stop
                 GCodeFile.WriteLine("G00 Z" + ToolsChange.Text)                 'Najeď na bezpečnou výšku (nepoužívá se provozní výška kvůli proudění)
-                GCodeFile.WriteLine("(--- Clamp tool with diameter " + Tools(Convert.ToInt32(MillAxes(i, 2))).ToString("N2") + " mm ---)")
+                GCodeFile.WriteLine("(--- Clamp tool with diameter " + Tools(Convert.ToInt32(MillAxes(i, 2))).ToString("N2", Globalization.CultureInfo.InvariantCulture) + " mm ---)")
                 GCodeFile.WriteLine("M01")                                      'Vyzvi k výměně nástroje
                 GCodeFile.WriteLine("M03")                                      'Vřeteno vpřed
             End If
@@ -344,7 +351,7 @@ Chyba:                                          'Návěští chyby při importu
             Do Until Z >= OldZ                                                    'Dokud je nastavená hloubka větší než minulá
                 OldZ = Z
                 ' Each pass plunges to the new depth at the Z feedrate before the XY cut.
-                GCodeFile.WriteLine("G01 Z" + Z.ToString("N3") + " F" + FeedrateZ.Text) 'Najeď do dalše vrstvy v Z
+                GCodeFile.WriteLine("G01 Z" + Z.ToString("N3", Globalization.CultureInfo.InvariantCulture) + " F" + FeedrateZ.Text) 'Najeď do dalše vrstvy v Z
                 If Flip Then                                                    'Pokud je v pořadí sudých
                     GCodeFile.WriteLine("G01 " + MillAxes(i, 1) + " F" + FeedrateXY.Text)   'Najeď na cíl XY
                     Flip = False
@@ -370,6 +377,7 @@ Chyba:                                          'Návěští chyby při importu
 
         Exit Sub
 Chyba:                                          'Návěští chyby při importu
+        If GCodeFile IsNot Nothing Then GCodeFile.Close()
         Message = MsgBox("File export error!", MsgBoxStyle.Critical, "Warning !")    'Oznámení o chybě v okně zprávy
 
     End Sub

@@ -50,6 +50,17 @@ Public Class ImportExportTests
     End Sub
 
     <Fact>
+    Public Sub OnACommaDecimalSystemTheExportWritesDecimalPoints()
+        Using run As New ProgramRun(SettingsTests.Config(depthStep:="0,6", depth:="1,5"), language:="de_DE.UTF-8")
+            Import(run, DrillFile)
+            run.WaitForWindow("File with 2 tool(s) and 3 hole(s) has been imported successfuly.", controls:=True)
+            Dim exported = SettingsTests.Export(run)
+            Assert.Contains("(--- Clamp tool with diameter 0.80 mm ---)", exported)
+            Assert.Contains("G01 Z-1.500 F50", exported)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AToolNumberAbove20EndsInTheWarning()
         Using run As New ProgramRun(SettingsTests.Config())
             Import(run, "M48|T21C0.500|%|T21|X1.0Y1.0G85X2.0Y1.0|M30")

@@ -26,9 +26,10 @@ Public NotInheritable Class ProgramRun
 
     ''' <summary>
     ''' Copies the built program and starts it. A config text replaces the shipped Config.txt;
-    ''' withoutConfig deletes it.
+    ''' withoutConfig deletes it. A language such as de_DE.UTF-8 sets the program's culture.
     ''' </summary>
-    Public Sub New(Optional config As String = Nothing, Optional withoutConfig As Boolean = False)
+    Public Sub New(Optional config As String = Nothing, Optional withoutConfig As Boolean = False,
+                   Optional language As String = Nothing)
         Directory.CreateDirectory(Folder)
         For Each builtFile In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory)
             File.Copy(builtFile, Path.Combine(Folder, Path.GetFileName(builtFile)))
@@ -40,6 +41,7 @@ Public NotInheritable Class ProgramRun
             .WorkingDirectory = Folder, .UseShellExecute = False,
             .RedirectStandardError = True}
         start.EnvironmentVariables("MONO_IOMAP") = "all"
+        If language IsNot Nothing Then start.EnvironmentVariables("LANG") = language
         Program = Process.Start(start)
         AddHandler Program.ErrorDataReceived, Sub(sender, e) Printed.AppendLine(e.Data)
         Program.BeginErrorReadLine()

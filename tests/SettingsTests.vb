@@ -2,8 +2,9 @@
 Public Class SettingsTests
 
     ''' <summary>A Config.txt in the form that OpenConfig reads and SaveConfig writes.</summary>
-    Public Shared Function Config(Optional depthStep As String = "0.6", Optional toolsChange As String = "Y") As String
-        Return String.Join(vbLf, "+Start script", "G21", "G90", "-Start script", "5", "1", "200", "50", "1.5",
+    Public Shared Function Config(Optional depthStep As String = "0.6", Optional toolsChange As String = "Y",
+                                  Optional depth As String = "1.5") As String
+        Return String.Join(vbLf, "+Start script", "G21", "G90", "-Start script", "5", "1", "200", "50", depth,
                            depthStep, "12000", toolsChange, "30", "+End script", "M05", "M30", "-End script", "")
     End Function
 
@@ -51,6 +52,16 @@ Public Class SettingsTests
     <Fact>
     Public Sub AMissingConfigShowsTheWarning()
         Using run As New ProgramRun(withoutConfig:=True)
+            run.WaitForWindow("Warning !")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AConfigThatEndsBeforeAMarkerShowsTheWarning()
+        Using run As New ProgramRun("G21" & vbLf & "5" & vbLf)
+            run.WaitForWindow("Warning !")
+        End Using
+        Using run As New ProgramRun(Config().Replace("-End script", ""))
             run.WaitForWindow("Warning !")
         End Using
     End Sub

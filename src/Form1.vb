@@ -281,7 +281,7 @@ Chyba:                                          'Návěští chyby při importu
         Dim ActualTool As String        'Kontrolní výměna nástroje
         Dim i As Integer                'Proměnná integer
         Dim Z As Single                 'Proměnná aktuální hloubky v Z
-        Dim Step1 As Single             'Proměnná hloubkového kroku
+        Dim ZStep As Single             'Proměnná hloubkového kroku
         Dim DepthMax As Single          'Proměnná maximální hloubky
         Dim OldZ As Single              'Proměnná minulé hloubky
         Dim Strings() As String         'Proměnná řetězce
@@ -311,7 +311,7 @@ Chyba:                                          'Návěští chyby při importu
         ' example, "5" becomes "G00 Z5.000".
         GCodeFile.WriteLine("G00 Z" + RapidMove.Text + ".000")          'Najeď nad vrtaný otvor
 
-        Step1 = Convert.ToSingle(DepthStep.Text)                        'Načtení kroku vrstvy do proměnné
+        ZStep = Convert.ToSingle(DepthStep.Text)                        'Načtení kroku vrstvy do proměnné
         ' Depth is entered as a positive number and cut below zero, so 1.5 gives a DepthMax of
         ' -1.5.
         DepthMax = Convert.ToSingle(Depth.Text) * (-1)                  'Načtení maximální hloubky do proměnné
@@ -340,7 +340,7 @@ Chyba:                                          'Návěští chyby při importu
             GCodeFile.WriteLine("G00 Z" + SafeZ.Text + ".000")              'Najeď na bezpečnou výšku
             Z = 0                                                           'Nastav výchozí hloubku na nulu
             OldZ = 0                                                        'Nastav výchozí kontrolní hloubku na nulu
-            Z -= Step1                                                      'Pro cyklus
+            Z -= ZStep                                                      'Pro cyklus
             If Z < DepthMax Then                                            'Pokud první krok přesahuje maximum,
                 Z = DepthMax                                                'pak Z se nastaví na maximální hloubku
             End If
@@ -359,7 +359,7 @@ Chyba:                                          'Návěští chyby při importu
                     GCodeFile.WriteLine("G01 " + MillAxes(i, 0) + " F" + FeedrateXY.Text)   'Najeď na cíl XY
                     Flip = True                                                 'Jinak zpět na střed
                 End If
-                Z -= Step1                                                  'Následující krok
+                Z -= ZStep                                                  'Následující krok
                 If Z < DepthMax Then                                        'Pokud jsem dosáhl maxima, 
                     Z = DepthMax                                            'pak Z se nastaví na maximální hduboku
                 End If
